@@ -4,7 +4,7 @@ Module formworkcalcs
     ''' "Formwork Results" heading. yend returns a position 40 below the last row so the caller can
     ''' carry on under it.
     ''' </summary>
-    Sub formresults(ByVal g As Graphics, ByVal yb As Single, ByVal xb As Single, ByVal p As String, ByRef yend As Single)
+    Sub formresults(ByVal g As Graphics, ByVal yb As Single, ByVal xb As Single, ByVal p As String, Optional ByRef yend As Single = 0)
         Dim Message As String = "Formwork Results"
         Dim Y = yb
         Dim X = xb
