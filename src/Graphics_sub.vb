@@ -596,16 +596,16 @@ Module Graphics_sub
             'Continuous Span internal
             If state = "cr" Then
                 ' Both negative ends are evaluated against the same M_nss.
-                Return (Math.Min(slab.I_x.cr + (slab.I_x.gcr - slab.I_x.cr) * (slab.M_cr / M_ss) ^ 3, slab.I_x.gcr) / 2 + Math.Min(slab.I_xln.cr + (slab.I_xln.gcr - slab.I_xln.cr) * (slab.M_nlcr * 1000000 / M_nss) ^ 3, slab.I_xln.gcr) / 4 + Math.Min(slab.I_xrn.cr + (slab.I_xrn.gcr - slab.I_xrn.cr) * (slab.M_nrcr * 1000000 / M_nss) ^ 3, slab.I_xrn.gcr) / 4)
+                Return (Math.Min(slab.I_x.cr + (slab.I_x.gcr - slab.I_x.cr) * (slab.M_cr * 1000000 / M_ss) ^ 3, slab.I_x.gcr) / 2 + Math.Min(slab.I_xln.cr + (slab.I_xln.gcr - slab.I_xln.cr) * (slab.M_nlcr * 1000000 / M_nss) ^ 3, slab.I_xln.gcr) / 4 + Math.Min(slab.I_xrn.cr + (slab.I_xrn.gcr - slab.I_xrn.cr) * (slab.M_nrcr * 1000000 / M_nss) ^ 3, slab.I_xrn.gcr) / 4)
             Else
-                Return (Math.Min(slab.I_x.s + (slab.I_x.g - slab.I_x.s) * (slab.M_cr / M_ss) ^ 3, slab.I_x.g) / 2 + Math.Min(slab.I_xln.s + (slab.I_xln.g - slab.I_xln.s) * (slab.M_nlcr * 1000000 / M_nss) ^ 3, slab.I_xln.g) / 4 + Math.Min(slab.I_xrn.s + (slab.I_xrn.g - slab.I_xrn.s) * (slab.M_nrcr * 1000000 / M_nss) ^ 3, slab.I_xrn.g) / 4)
+                Return (Math.Min(slab.I_x.s + (slab.I_x.g - slab.I_x.s) * (slab.M_cr * 1000000 / M_ss) ^ 3, slab.I_x.g) / 2 + Math.Min(slab.I_xln.s + (slab.I_xln.g - slab.I_xln.s) * (slab.M_nlcr * 1000000 / M_nss) ^ 3, slab.I_xln.g) / 4 + Math.Min(slab.I_xrn.s + (slab.I_xrn.g - slab.I_xrn.s) * (slab.M_nrcr * 1000000 / M_nss) ^ 3, slab.I_xrn.g) / 4)
             End If
         ElseIf type = 2 Then
             'Continuous Span external
             If state = "cr" Then
-                Return (Math.Min(slab.I_x.cr + (slab.I_x.gcr - slab.I_x.cr) * (slab.M_cr / M_ss) ^ 3, slab.I_x.gcr) / 2 + Math.Min(slab.I_xln.cr + (slab.I_xln.gcr - slab.I_xln.cr) * (slab.M_nlcr * 1000000 / M_nss) ^ 3, slab.I_xln.gcr) / 2)
+                Return (Math.Min(slab.I_x.cr + (slab.I_x.gcr - slab.I_x.cr) * (slab.M_cr * 1000000 / M_ss) ^ 3, slab.I_x.gcr) / 2 + Math.Min(slab.I_xln.cr + (slab.I_xln.gcr - slab.I_xln.cr) * (slab.M_nlcr * 1000000 / M_nss) ^ 3, slab.I_xln.gcr) / 2)
             Else
-                Return (Math.Min(slab.I_x.s + (slab.I_x.g - slab.I_x.s) * (slab.M_cr / M_ss) ^ 3, slab.I_x.g) / 2 + Math.Min(slab.I_xln.s + (slab.I_xln.g - slab.I_xln.s) * (slab.M_nlcr * 1000000 / M_nss) ^ 3, slab.I_xln.g) / 2)
+                Return (Math.Min(slab.I_x.s + (slab.I_x.g - slab.I_x.s) * (slab.M_cr * 1000000 / M_ss) ^ 3, slab.I_x.g) / 2 + Math.Min(slab.I_xln.s + (slab.I_xln.g - slab.I_xln.s) * (slab.M_nlcr * 1000000 / M_nss) ^ 3, slab.I_xln.g) / 2)
             End If
         Else
             ' An unknown type warns the user, then falls back to the single-span expression

@@ -43,6 +43,17 @@ Public Class ResultPageTests
         Assert.Equal(0.0!, Main.slab.M_uo)
     End Sub
 
+    <Fact>
+    Sub ContinuousSpansCrackTheSpanAsASingleSpanDoes()
+        Dim f = Started()
+        ShowTab(f, 2)
+        ' With the supports fully cracked, what is left is the span's own effective inertia,
+        ' weighted 1/2 on an external span and on an internal one.
+        Dim span = Graphics_sub.I_eff(0, "s", Main.slab.Ms_s, 0)
+        Near(span / 2 + Main.slab.I_xln.s / 2, Graphics_sub.I_eff(2, "s", Main.slab.Ms_s, 1.0E+30))
+        Near(span / 2 + Main.slab.I_xln.s / 4 + Main.slab.I_xrn.s / 4, Graphics_sub.I_eff(1, "s", Main.slab.Ms_s, 1.0E+30))
+    End Sub
+
     ''' <summary>Runs a report's page handler page by page, as PrintDocument does.</summary>
     Private Function Pages(ByVal handler As String) As Integer
         Dim f = Started()
