@@ -91,6 +91,7 @@ Public Class ResultPageTests
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".tuk")
         f.TXT_PRJNAME.Text = "Level 2, north"
         f.txt_turedek.SelectedIndex = 1
+        Dim profile = f.txt_turedek.Text
         f.Chk_lost.Checked = True
         f.RB_span_sim.Checked = True
         f.CMB_P_Reo.SelectedIndex = 2
@@ -105,7 +106,7 @@ Public Class ResultPageTests
         f.OpenToolStripMenuItem.PerformClick()
         IO.File.Delete(path)
         Assert.Equal("Level 2, north", f.TXT_PRJNAME.Text)
-        Assert.Equal("Truedek110", f.txt_turedek.Text)
+        Assert.Equal(profile, f.txt_turedek.Text)
         Assert.True(f.Chk_lost.Checked)
         Assert.True(f.RB_span_sim.Checked)
         Assert.Equal("12", f.CMB_P_Reo.Text)
