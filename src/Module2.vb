@@ -1,5 +1,3 @@
-Imports System.Drawing.Drawing2D
-
 Module Module2
     ''' <summary>
     ''' Draws the graph that the Ref flags pick inside the box (x, y, w, h): Ref(0) design actions,
@@ -137,7 +135,7 @@ Module Module2
         Dim lx As Single = left
         For c = 0 To count - 1
             Dim pen As New Pen(colours(c), 2)
-            If Ref(5).swt And c > 0 Then pen.DashStyle = DashStyle.Dash
+            If Ref(5).swt And c > 0 Then pen.DashStyle = Drawing2D.DashStyle.Dash
             Dim pts(n) As PointF
             Dim big As Integer = 0
             For i = 0 To n
