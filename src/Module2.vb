@@ -4,13 +4,14 @@ Module Module2
     ''' Ref(1) stresses, Ref(2) deflections or Ref(5) fire design, for the formwork stage (Ref(3))
     ''' or the composite stage (Ref(4)). Fire design is always the composite stage. p = "S" also
     ''' draws the six selectors along the top and stores their rectangles in Ref, which the
-    ''' Picture_Results mouse handlers read; p = "P" draws the graph alone.
+    ''' Picture_Results mouse handlers read; p = "P" draws the graph alone, below the first line,
+    ''' where the printed pages write the panel's caption.
     ''' </summary>
     Sub formgraphresults(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single, ByVal p As String)
         Dim n As Integer = 50
         Dim capfont As New Font("Arial", 10, FontStyle.Bold)
         Dim smallfont As New Font("Arial", 8)
-        Dim top As Single = y
+        Dim top As Single = If(p = "P", y + capfont.GetHeight(g), y)
 
         If p = "S" Then
             ' Captions in screen order, each with the Ref index it switches.
