@@ -93,7 +93,7 @@ Module Composite
                     ElseIf x2 > 0 And x1 > x2 And x2 < 0.8 * prob.d Then
                         a = x2
                     Else
-                        resp = MsgBox("Warning", MsgBoxStyle.Information, "Insufficent concrete strength")
+                        resp = MsgBox("Insufficent concrete strength", MsgBoxStyle.Information, "Warning")
                         a = 0.8 * prob.d
                     End If
                     d_c = a + (slab.d_c - prob.d)
@@ -117,7 +117,7 @@ Module Composite
         slab.ku = k_u
         'Concrete
         Dim b_s, bw As Single
-        depth = slab.d_c - reinf(0).y_r
+        depth = reinf(0).y_r
         bw = 1000
         ' For example, depth 100 gives 1.1 × 1.5 = 1.65, and the factor bottoms out at 0.8 from a
         ' depth of about 873.
@@ -155,6 +155,7 @@ Module Composite
         slab.M_nluo = Mn
         slab.knlu = kud
 
+        d_req = reinf(3).y_r
         F = reinf(3).A * 500
         C = F / alpha2(f_t) / f_t / Jd / gamma(f_t)
         aa = slab.d_c - d_req - gamma(f_t) * C / 2

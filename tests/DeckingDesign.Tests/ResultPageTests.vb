@@ -34,6 +34,11 @@ Public Class ResultPageTests
         Assert.True(Main.slab.M_uo > 0 And Main.slab.M_uo < Main.slab.M_u)
         ' The stress block lies in the topping over the deck.
         Assert.InRange(Main.slab.ku * 220, 1, 220 - Main.prob.d)
+        ' The concrete's shear is worked on the depth down to the deck, so a deeper slab takes more.
+        Dim shear = Main.slab.V_uc
+        TypeAndLeave(f.Txt_slab_d, "260")
+        ShowTab(f, 2)
+        Assert.True(Main.slab.V_uc > shear, Main.slab.V_uc & " against " & shear)
         Dim drawn = Page(Sub(g) Graphics_sub.Compresults(g, 0, 5, "S", 1000))
         Assert.True(Main.slab.alp_cc > 0)
         Assert.True(Pixels(drawn, Color.Green) > 0)
