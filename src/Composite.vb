@@ -236,11 +236,11 @@ Module Composite
         ElseIf no_props = 1 Then
             If pre_camb > 0 Then
                 f_p = 0
+                ' This is the load that would produce the camber on a simple span, from δ =
+                ' 5wL⁴/(384EI), using E = 200000 and 0.75 of the deck inertia times
+                ' slab.space.
+                eq_cam = pre_camb / 5 * 384 / slab.span ^ 4 * 200000 * (prob.I_x * slab.space * 0.75)
                 If eq_cam <= slab.wup Then
-                    ' This is the load that would produce the camber on a simple span, from δ =
-                    ' 5wL⁴/(384EI), using E = 200000 and 0.75 of the deck inertia times
-                    ' slab.space.
-                    eq_cam = pre_camb / 5 * 384 / slab.span ^ 4 * 200000 * (prob.I_x * slab.space * 0.75)
                     ' f_p is the load left after the camber is taken up; if it is positive, it is
                     ' carried with the mid prop.
                     f_p = slab.wsp - eq_cam
@@ -267,12 +267,12 @@ Module Composite
                         stresscht(1, i).x = i * d_s
                         momcht(1, i).x = i * d_s
                         If i * d_s <= slab.span / 2 Then
-                            stresscht(1, i).yu = dLF * (stresscht(1, i).yu + ((dd_sp * (i * d_s)) - (f_p * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (prob.d - prob.y_b)))
-                            stresscht(1, i).ys = dLF * (stresscht(1, i).ys + ((dd_sp * (i * d_s)) - (f_p * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (-prob.y_b)))
+                            stresscht(1, i).yu = stresscht(1, i).yu + dLF * ((dd_sp * (i * d_s)) - (f_p * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (prob.d - prob.y_b))
+                            stresscht(1, i).ys = stresscht(1, i).ys + dLF * ((dd_sp * (i * d_s)) - (f_p * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (-prob.y_b))
                             stresscht(1, no_parts - i).yu = stresscht(1, i).yu
                             stresscht(1, no_parts - i).ys = stresscht(1, i).ys
-                            momcht(1, i).yu = stresscht(1, i).yu + (ws_t * (i * d_s) - (dd_fp * (i * d_s) ^ 2) / 2)
-                            momcht(1, i).ys = stresscht(1, i).ys + (dd_sp * (i * d_s) - (f_p * (i * d_s) ^ 2) / 2)
+                            momcht(1, i).yu = momcht(1, i).yu + (ws_t * (i * d_s) - (dd_fp * (i * d_s) ^ 2) / 2)
+                            momcht(1, i).ys = momcht(1, i).ys + (dd_sp * (i * d_s) - (f_p * (i * d_s) ^ 2) / 2)
                             momcht(1, no_parts - i).yu = momcht(1, i).yu
                             momcht(1, no_parts - i).ys = momcht(1, i).ys
                             If stresscht(1, i).ys > mps_f Then mps_f = stresscht(1, i).ys
@@ -291,14 +291,15 @@ Module Composite
                     stresscht(1, i).x = i * d_s
                     momcht(1, i).x = i * d_s
                     If i * d_s <= slab.span / 2 Then
-                        stresscht(1, i).yu = (((ws_t * (i * d_s)) - (slab.wsp * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (prob.d - prob.y_b)))
-                        stresscht(1, i).ys = (((ws_t * (i * d_s)) - (slab.wsp * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (-prob.y_b)))
+                        stresscht(1, i).yu = dLF * (((ws_t * (i * d_s)) - (slab.wsp * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (prob.d - prob.y_b)))
+                        stresscht(1, i).ys = dLF * (((ws_t * (i * d_s)) - (slab.wsp * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (-prob.y_b)))
                         stresscht(1, no_parts - i).yu = stresscht(1, i).yu
                         stresscht(1, no_parts - i).ys = stresscht(1, i).ys
                         momcht(1, i).yu = (wu_t * (i * d_s) - (slab.wup * (i * d_s) ^ 2) / 2)
                         momcht(1, i).ys = (ws_t * (i * d_s) - (slab.wsp * (i * d_s) ^ 2) / 2)
                         momcht(1, no_parts - i).yu = momcht(1, i).yu
                         momcht(1, no_parts - i).ys = momcht(1, i).ys
+                        If stresscht(1, i).ys > mps_f Then mps_f = stresscht(1, i).ys
                     End If
                 Next
 
