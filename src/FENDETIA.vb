@@ -4,7 +4,7 @@ Module FENDETIA
     ''' Moment along a span from end moments M1 and M2 and uniform load W, with W scaled by 1/1e6.
     ''' m(0, i) holds 51 positions L/50 apart, and m(1, i) holds the moment at each.
     ''' </summary>
-    Sub momdis(ByVal M1, ByVal M2, ByVal L, ByVal W, ByVal x1, ByVal x2, ByVal xm, ByVal MM, ByVal m)
+    Sub momdis(ByVal M1, ByVal M2, ByVal L, ByVal W, ByRef x1, ByRef x2, ByRef xm, ByRef MM, ByVal m)
         Dim a, b, c As Single
         a = -W / 1000000 / 2
         b = (-M2 + M1) / L + W / 1000000 * L / 2
@@ -13,7 +13,7 @@ Module FENDETIA
         ' x1 and x2 are set to -1 when the moment curve has no two zero crossings.
         If b ^ 2 - 4 * a * c > 0 Then
             x1 = (-b + Math.Sqrt(b ^ 2 - 4 * a * c)) / 2 / a
-            x2 = (-b + Math.Sqrt(b ^ 2 - 4 * a * c)) / 2 / a
+            x2 = (-b - Math.Sqrt(b ^ 2 - 4 * a * c)) / 2 / a
         Else
             x1 = -1
             x2 = -1
