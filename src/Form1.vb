@@ -556,8 +556,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Formwork results with Ref(3) on, then the composite section with Ref(3) off; the header
-    ''' numbers this page 1.
+    ''' Formwork results with Ref(3) on, numbered page 1; the next call draws the composite section
+    ''' with Ref(3) off on page 2.
     ''' </summary>
     Private Sub printinp_printfpage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 
@@ -572,7 +572,9 @@ Public Class Form1
         Dim mypen As New Pen(Color.LightGray, 1)
         Dim stringformat1 As New StringFormat()
         Dim lst_txt_band As Integer
+        Static composite_next As Boolean
         lst_txt_band = 1
+        If composite_next Then lst_txt_band = 2
         e.HasMorePages = True
         stringformat1.Alignment = StringAlignment.Near
         stringformat1.LineAlignment = StringAlignment.Far
@@ -590,6 +592,7 @@ Public Class Form1
         Main.Ref(3).swt = True
 
         Call headers(e.Graphics, right_mr, left_mr, top_mr, bottom_mr, lst_txt_band)
+        If composite_next Then GoTo composite_page
 
         stringformat.Alignment = StringAlignment.Near
         e.Graphics.DrawString("Formwork Design", bandfont1, normalfontBrush, left_mr, top_mr + 20, stringformat)
@@ -638,6 +641,10 @@ Public Class Form1
         Call formgraphresults(e.Graphics, Polygon_Box_Left, Polygon_Top, right_mr - left_mr, Polygon_Box_hgt, "P")
 
         e.HasMorePages = True
+        composite_next = True
+        Exit Sub
+composite_page:
+        composite_next = False
         Main.Ref(3).swt = False
         stringformat.Alignment = StringAlignment.Near
         e.Graphics.DrawString("Composite Design", bandfont1, normalfontBrush, left_mr, top_mr + 20, stringformat)
@@ -1420,7 +1427,7 @@ Public Class Form1
         Dim Answer As Integer
 err_msg:
         Answer = MsgBox("Error in Reading Data File", MsgBoxStyle.OkOnly)
-        FileClose(1)
+        FileClose(2)
 
     End Sub
 
