@@ -141,7 +141,7 @@ L0:
             ' openfilename is set before the write, so later saves go to this path even if this
             ' write fails.
             openfilename = savedialog.FileName
-            savedir = savedialog.InitialDirectory
+            savedir = IO.Path.GetDirectoryName(savedialog.FileName)
             FileOpen(1, savedialog.FileName, OpenMode.Output)
             Save_Data()
             FileClose(1)

@@ -34,6 +34,8 @@ Module Print
                 MessageBox.Show("An error occurred while printing")
             End Try
         End If
+        prnDoc.Dispose()
+        dlg.Dispose()
 
     End Sub
     ''' <summary>

@@ -184,7 +184,7 @@ Module formworkcalcs
             End If
             Y += 20
 
-            writecapacity("V", "", "*", slab.Vs_cu / 1000, X, Y, g, "kNm/m", 1)
+            writecapacity("V", "", "*", slab.Vs_cu / 1000, X, Y, g, "kN", 1)
             If slab.Vs_cu < prob.V_u Then
                 g.DrawString(Format(slab.Vs_cu / prob.V_u, "0.00") + " < 1 OK", New Font("Calibri", 10, FontStyle.Regular), MyBrushOK, New Point(X + 120, Y))
             Else
@@ -250,7 +250,7 @@ Module formworkcalcs
             ' Shear is the simple-span reaction of momload plus 3/8 of the remaining load over the
             ' half-span. 3/8 is the end-reaction factor of a two-span continuous beam.
             slab.Vs_cu = slab.span / 2 * momload + 3 * (slab.wsp - momload) / 8 * slab.span / 2
-            writecapacity("V", "", "*", slab.Vs_cu / 1000, X, Y, g, "kNm/m", 11)
+            writecapacity("V", "", "*", slab.Vs_cu / 1000, X, Y, g, "kN", 11)
             If slab.Vs_cu < prob.V_u Then
                 g.DrawString(Format(slab.Vs_cu / prob.V_u, "0.00") + " < 1 OK", New Font("Calibri", 10, FontStyle.Regular), MyBrushOK, New Point(X + 120, Y))
             Else
