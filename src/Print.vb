@@ -103,7 +103,7 @@ Module Print
                 ht = (mba - mta - 90) / 3
                 e.Graphics.DrawString("Design Actions", font_head, blackBrush, mla, Y, drawFormat)
                 e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
-                Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                 Ref(0).swt = False
                 Ref(1).swt = True
                 Ref(2).swt = False
@@ -115,7 +115,7 @@ Module Print
                 Y = Y + ht + 30
                 e.Graphics.DrawString("Dalnoren Stresses", font_head, blackBrush, mla, Y, drawFormat)
 
-                Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                 e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
                 Ref(0).swt = False
                 Ref(1).swt = False
@@ -127,7 +127,7 @@ Module Print
                 Y = Y + ht + 30
                 e.Graphics.DrawString("Deflections", font_head, blackBrush, mla, Y, drawFormat)
                 e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
-                Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                 e.HasMorePages = True
 
                 pagenum = pagenum + 1
@@ -147,7 +147,7 @@ Module Print
                     ht = (mba - mta - 90) / 3
                     e.Graphics.DrawString("Design Actions", font_head, blackBrush, mla, Y, drawFormat)
                     e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
-                    Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                    ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                     Ref(0).swt = False
                     Ref(1).swt = True
                     Ref(2).swt = False
@@ -158,7 +158,7 @@ Module Print
                     Y = Y + ht + 30
                     e.Graphics.DrawString("Dalnoren Stresses", font_head, blackBrush, mla, Y, drawFormat)
 
-                    Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                    ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                     e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
                     Ref(0).swt = False
                     Ref(1).swt = False
@@ -170,7 +170,7 @@ Module Print
                     Y = Y + ht + 30
                     e.Graphics.DrawString("Deflections", font_head, blackBrush, mla, Y, drawFormat)
                     e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
-                    Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                    ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
 
 
                     pagenum = pagenum + 1
@@ -191,7 +191,7 @@ Module Print
                         ht = (mba - mta - 90) / 3
                         e.Graphics.DrawString("Fire Design", font_head, blackBrush, mla, Y, drawFormat)
                         e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
-                        Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                        ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                         ' Page 4 is the last page, so pagenum is not advanced.
                         e.HasMorePages = False
                     Else
@@ -255,7 +255,7 @@ Module Print
                 ht = (mba - mta - 90) / 3
                 e.Graphics.DrawString("Design Actions", font_head, blackBrush, mla, Y, drawFormat)
                 e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
-                Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                 Ref(0).swt = False
                 Ref(1).swt = True
                 Ref(2).swt = False
@@ -267,7 +267,7 @@ Module Print
                 Y = Y + ht + 30
                 e.Graphics.DrawString("Dalnoren Stresses", font_head, blackBrush, mla, Y, drawFormat)
 
-                Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                 e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
                 Ref(0).swt = False
                 Ref(1).swt = False
@@ -279,7 +279,7 @@ Module Print
                 Y = Y + ht + 30
                 e.Graphics.DrawString("Deflections", font_head, blackBrush, mla, Y, drawFormat)
                 e.Graphics.DrawRectangle(pen, mla, Y, mcr - mcl, ht)
-                Module2.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
+                ResultsGraph.formgraphresults(e.Graphics, mla, Y, mcr - mcl, ht, "P")
                 e.HasMorePages = False
 
                 pagenum = pagenum + 1

@@ -51,7 +51,7 @@ Module Program
         Main.slab.Q_s3 = Val(f.Txt_Qc.Text)
         Main.slab.Q = Val(f.Txt_Q.Text)
         Main.slab.G = Val(f.Txt_Gs.Text)
-        Module1.designloads()
+        Loads.designloads()
         Main.Ref(3).swt = True
         Main.Ref(0).swt = True
         Return f

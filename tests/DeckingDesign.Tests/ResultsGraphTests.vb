@@ -7,7 +7,7 @@ Public Class ResultsGraphTests
         Dim bmp As New Bitmap(828, 445)
         Using g = Graphics.FromImage(bmp)
             g.Clear(Color.White)
-            Module2.formgraphresults(g, 0, 0, bmp.Width, bmp.Height, p)
+            ResultsGraph.formgraphresults(g, 0, 0, bmp.Width, bmp.Height, p)
         End Using
         Return bmp
     End Function

@@ -1,4 +1,4 @@
-Module Module2
+Module ResultsGraph
     ''' <summary>
     ''' Draws the graph that the Ref flags pick inside the box (x, y, w, h): Ref(0) design actions,
     ''' Ref(1) stresses, Ref(2) deflections or Ref(5) fire design, for the formwork stage (Ref(3))

@@ -1,4 +1,4 @@
-Module Module1
+Module Loads
     ''' <summary>
     ''' Fills slab loads, moments, shear and camber values from prob, slab and Form1 fields; each
     ''' branch sets g_sw and P_s so that g_sw + P_s equals the slab self-weight plus prob.g_sw.
