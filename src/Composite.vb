@@ -237,9 +237,9 @@ Module Composite
             If pre_camb > 0 Then
                 f_p = 0
                 ' This is the load that would produce the camber on a simple span, from δ =
-                ' 5wL⁴/(384EI), using E = 200000 and 0.75 of the deck inertia times
+                ' 5wL⁴/(384EI), using E = E_s and 0.75 of the deck inertia times
                 ' slab.space.
-                eq_cam = pre_camb / 5 * 384 / slab.span ^ 4 * 200000 * (prob.I_x * slab.space * 0.75)
+                eq_cam = pre_camb / 5 * 384 / slab.span ^ 4 * E_s * (prob.I_x * slab.space * 0.75)
                 If eq_cam <= slab.wup Then
                     ' f_p is the load left after the camber is taken up; if it is positive, it is
                     ' carried with the mid prop.
@@ -534,7 +534,7 @@ Module Composite
         Dim d_ts, ra, rb, rc, d_a, d_b, ca2, cc2 As Single
         Dim sh_a, sh_b, defl As Single
         Dim lop As Integer
-        E_cs = 200000
+        E_cs = E_s
         E_c_d = E_c(slab.f_c)
         slab.E_c.s = E_c_d
 

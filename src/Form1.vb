@@ -383,9 +383,9 @@ Public Class Form1
 
         ' Deck self-weight is subtracted before the slab weight is converted to an equivalent
         ' depth. The same formulas are repeated in reo_update and must stay identical.
-        Label19.Text = "Effective Depth = " & Format((Main.slab.wsp - Main.prob.g_sw) / (Main.g * 2500 / (1000 * 1000000)) / 1000, "0.0") & " mm/m"
+        Label19.Text = "Effective Depth = " & Format((Main.slab.wsp - Main.prob.g_sw) / (Main.g * compo.roe / (1000 * 1000000)) / 1000, "0.0") & " mm/m"
         If Main.slab.wsv > 0 Then
-            Label40.Text = "Eff. Void Depth = " & Format(Main.slab.wsv / (Main.g * 2500 / (1000 * 1000000)) / 1000, "0.0") & " mm/m"
+            Label40.Text = "Eff. Void Depth = " & Format(Main.slab.wsv / (Main.g * compo.roe / (1000 * 1000000)) / 1000, "0.0") & " mm/m"
         Else
             Label40.Text = ""
 
@@ -1102,9 +1102,9 @@ composite_page:
 
         Label41.Text = "Deck Weight = " & Format(Main.prob.g_sw, "0.00") & " kPa"
 
-        Label19.Text = "Effective Depth = " & Format((Main.slab.wsp - Main.prob.g_sw) / (Main.g * 2500 / (1000 * 1000000)) / 1000, "0.0") & " mm/m"
+        Label19.Text = "Effective Depth = " & Format((Main.slab.wsp - Main.prob.g_sw) / (Main.g * compo.roe / (1000 * 1000000)) / 1000, "0.0") & " mm/m"
         If Main.slab.wsv > 0 Then
-            Label40.Text = "Eff. Void Depth = " & Format(Main.slab.wsv / (Main.g * 2500 / (1000 * 1000000)) / 1000, "0.0") & " mm/m"
+            Label40.Text = "Eff. Void Depth = " & Format(Main.slab.wsv / (Main.g * compo.roe / (1000 * 1000000)) / 1000, "0.0") & " mm/m"
         Else
             Label40.Text = ""
 

@@ -10,77 +10,77 @@ Module Loads
         ' Concrete at 2500 with d_c in mm gives kPa, e.g. d_c = 150 gives 9.81*150*2500/1000^2 =
         ' 3.68.
         If prob.Type = 1 Or prob.Type = 3 Or prob.Type = 6 Or prob.Type = 9 Then
-            slab.g_sw = g * slab.d_c * 2500 / 1000 ^ 2 + prob.g_sw
+            slab.g_sw = g * slab.d_c * compo.roe / 1000 ^ 2 + prob.g_sw
             P_s = 0
         ElseIf prob.Type = 2 Then
             ' If prob.d matches none of these depths, P_ro stays 0 and g_sw keeps the whole
             ' self-weight.
             If prob.d = 90 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 110 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 140 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 160 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 170 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             End If
 
 
             If prob.Type = 2 Then
                 ' What is taken from g_sw here is added to P_s on the next line, so the total load
                 ' is unchanged.
-                slab.g_sw = g * slab.d_c * 2500 / 1000 ^ 2 + prob.g_sw - P_ro * slab.space
+                slab.g_sw = g * slab.d_c * compo.roe / 1000 ^ 2 + prob.g_sw - P_ro * slab.space
                 P_s = P_ro * slab.space
             Else
-                slab.g_sw = g * slab.d_c * 2500 / 1000 ^ 2 + prob.g_sw - P_ro * slab.space - 178 * prob.d * g * 2500 / 1000 ^ 3 * (4 - slab.space)
-                P_s = P_ro * slab.space + 178 * prob.d * g * 2500 / 1000 ^ 3 * (4 - slab.space)
+                slab.g_sw = g * slab.d_c * compo.roe / 1000 ^ 2 + prob.g_sw - P_ro * slab.space - 178 * prob.d * g * compo.roe / 1000 ^ 3 * (4 - slab.space)
+                P_s = P_ro * slab.space + 178 * prob.d * g * compo.roe / 1000 ^ 3 * (4 - slab.space)
             End If
             ' Conversion of the text to Integer throws on non-numeric input; types outside 2, 4
             ' and 5 keep the previous band value.
             slab.band = Form1.Text_band.Text
         ElseIf prob.Type = 4 Or prob.Type = 5 Then
             If prob.d = 90 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 110 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 140 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 160 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 170 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             End If
 
 
             If prob.Type = 4 Then
-                slab.g_sw = g * slab.d_c * 2500 / 1000 ^ 2 + prob.g_sw - P_ro * slab.space
+                slab.g_sw = g * slab.d_c * compo.roe / 1000 ^ 2 + prob.g_sw - P_ro * slab.space
                 P_s = P_ro * slab.space
             Else
                 ' Same split as the other branches, but scaled by space instead of (4 - space).
-                slab.g_sw = g * slab.d_c * 2500 / 1000 ^ 2 + prob.g_sw - P_ro * slab.space - 178 * prob.d * g * 2500 / 1000 ^ 3 * slab.space
-                P_s = P_ro * slab.space + 178 * prob.d * g * 2500 / 1000 ^ 3 * slab.space
+                slab.g_sw = g * slab.d_c * compo.roe / 1000 ^ 2 + prob.g_sw - P_ro * slab.space - 178 * prob.d * g * compo.roe / 1000 ^ 3 * slab.space
+                P_s = P_ro * slab.space + 178 * prob.d * g * compo.roe / 1000 ^ 3 * slab.space
             End If
             slab.band = Form1.Text_band.Text
         ElseIf prob.Type = 7 Or prob.Type = 8 Then
             If prob.d = 90 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 110 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 140 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 160 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             ElseIf prob.d = 170 Then
-                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * 2500 / 1000 ^ 3
+                P_ro = (prob.Vd_a + prob.Vd_o) * (prob.d - 15) * g * compo.roe / 1000 ^ 3
             End If
             If prob.Type = 7 Then
-                slab.g_sw = g * slab.d_c * 2500 / 1000 ^ 2 + prob.g_sw - P_ro * slab.space
+                slab.g_sw = g * slab.d_c * compo.roe / 1000 ^ 2 + prob.g_sw - P_ro * slab.space
                 P_s = P_ro * slab.space
             Else
-                slab.g_sw = g * slab.d_c * 2500 / 1000 ^ 2 + prob.g_sw - P_ro * slab.space - 178 * prob.d * g * 2500 / 1000 ^ 3 * (4 - slab.space)
-                P_s = P_ro * slab.space + 178 * prob.d * g * 2500 / 1000 ^ 3 * (4 - slab.space)
+                slab.g_sw = g * slab.d_c * compo.roe / 1000 ^ 2 + prob.g_sw - P_ro * slab.space - 178 * prob.d * g * compo.roe / 1000 ^ 3 * (4 - slab.space)
+                P_s = P_ro * slab.space + 178 * prob.d * g * compo.roe / 1000 ^ 3 * (4 - slab.space)
             End If
         End If
 
@@ -174,15 +174,15 @@ Module Loads
         slab.Ms_cu = slab.span ^ 2 / 8 * slab.wup 'maximum Ultimate moment
         slab.Ms_cs = slab.span ^ 2 / 8 * slab.wsp
         ' Math.Round rounds halves to even, so the result is a multiple of 50.
-        slab.Q_A = Math.Round(slab.Ms_cu / slab.space / slab.span * 4000 / 9.81 / 1000 / 50, 0) * 50 'shear span calculation
+        slab.Q_A = Math.Round(slab.Ms_cu / slab.space / slab.span * 4000 / g / 1000 / 50, 0) * 50 'shear span calculation
         If prob.Type = 9 Then
             ' These use midspan deflection formulas: PL³/(48EI) for a point load and 5wL⁴/(384EI)
             ' for a UDL; types other than 9 use 0.75 of I_x.
-            slab.dqa = slab.Q_A * 9.81 * slab.span ^ 3 / prob.I_x / 195000 / 48 'camber due to a
-            slab.dc3 = 5 / 384 * slab.wsp * slab.span ^ 4 / 200000 / (prob.I_x * slab.space)
+            slab.dqa = slab.Q_A * g * slab.span ^ 3 / prob.I_x / 195000 / 48 'camber due to a
+            slab.dc3 = 5 / 384 * slab.wsp * slab.span ^ 4 / E_s / (prob.I_x * slab.space)
         Else
-            slab.dqa = slab.Q_A * 9.81 * slab.span ^ 3 / (prob.I_x * 0.75) / 195000 / 48 'camber due to a
-            slab.dc3 = 5 / 384 * slab.wsp * slab.span ^ 4 / 200000 / (prob.I_x * 0.75 * slab.space)
+            slab.dqa = slab.Q_A * g * slab.span ^ 3 / (prob.I_x * 0.75) / 195000 / 48 'camber due to a
+            slab.dc3 = 5 / 384 * slab.wsp * slab.span ^ 4 / E_s / (prob.I_x * 0.75 * slab.space)
         End If
 
         ' Single division by zero gives Infinity or NaN, not an exception, so the labels are only

@@ -50,9 +50,6 @@ Module Main
         Public n As Integer
         Public d_c As Single
         Public Const b As Single = 1000
-        ''' <summary>
-        ''' designloads uses the literal 2500, so changing roe alone does not change its results.
-        ''' </summary>
         Public Const roe As Single = 2500
         Public Q_s3 As Single
         Public Q As Single

@@ -60,7 +60,7 @@ Module ResultsGraph
             ' one that designloads (slab.dc3) and Compresults (delta_s) use for the stage.
             Dim EI, slope, before, dx As Single
             If stage = 1 Then
-                EI = 200000 * prob.I_x * slab.space * If(prob.Type = 9, 1, 0.75)
+                EI = E_s * prob.I_x * slab.space * If(prob.Type = 9, 1, 0.75)
             Else
                 EI = slab.E_c.s * I_eff(slab.span_type, "s", slab.Ms_s, slab.Ms_ns)
             End If

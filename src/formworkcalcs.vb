@@ -51,7 +51,7 @@ Module formworkcalcs
         X = xb + 15
         ' Converts the deck self-weight from kPa to kg/m². For example, 0.15 kPa * 1000 / 9.81 =
         ' 15.3 kg/m².
-        writedimM("Weight", "", "", prob.g_sw * 1000 / 9.81, X, Y, g)
+        writedimM("Weight", "", "", prob.g_sw * 1000 / Main.g, X, Y, g)
         Y += 20
         writedimO("D", "c", "", slab.d_c, X, Y, g)
         Y += 15
