@@ -12,7 +12,7 @@ Module Composite
         ' shear and the hogging sections.
         f_c = f_double * slab.f_c
         tens_need = 0.85 * f_c * 1000 * (slab.d_c - prob.d)
-        Dim F, Ac, C_ex, depth, a, kud, k_u, Mn, M, phiM, x_i_n, d_req, resp As Single
+        Dim F, Ac, C_ex, depth, a, kud, k_u, Mn, M, phiM, x_i_n, d_req As Single
         Dim E_lc, E_ls, E_rc, E_rs As Single
         'Central Span
         For st1 = 0 To 1
@@ -93,7 +93,7 @@ Module Composite
                     ElseIf x2 > 0 And x1 > x2 And x2 < 0.8 * prob.d Then
                         a = x2
                     Else
-                        resp = MsgBox("Insufficent concrete strength", MsgBoxStyle.Information, "Warning")
+                        MsgBox("Insufficent concrete strength", MsgBoxStyle.Information, "Warning")
                         a = 0.8 * prob.d
                     End If
                     d_c = a + (slab.d_c - prob.d)
@@ -218,7 +218,6 @@ Module Composite
             w_tct = slab.span / 2 * slab.wu
             For i = 0 To no_parts
                 d_s = slab.span / no_parts
-                d_s = slab.span / no_parts
                 stresscht(1, i).x = i * d_s
                 ' The negative sign makes the top fibre (prob.d - prob.y_b above the axis)
                 ' compressive and the soffit tensile under sagging moment. mps_f keeps the peak
@@ -247,7 +246,6 @@ Module Composite
                     dd_fp = slab.wup - eq_cam
                     d_sp = slab.span / 2 * eq_cam
                     For i = 0 To no_parts
-                        d_s = slab.span / no_parts
                         d_s = slab.span / no_parts
                         stresscht(1, i).x = i * d_s
                         stresscht(1, i).yu = dLF * ((d_sp * (i * d_s)) - (eq_cam * (i * d_s) ^ 2) / 2) / (-prob.I_x * slab.space / (prob.d - prob.y_b))
@@ -380,13 +378,13 @@ Module Composite
             d_3 = d2_1
             ' Here d_csf shifts the whole diagram by a constant. It is capped by both M_nluo and
             ' M_nruo only when the smaller cut-off moment is positive.
-            If (System.Math.Min(A_s, A_ss)) > 0 Then
-                d_csf = -(System.Math.Min(A_s, A_ss))
+            If Math.Min(A_s, A_ss) > 0 Then
+                d_csf = -Math.Min(A_s, A_ss)
                 If Math.Abs(d_csf + d2_1) > slab.M_nluo Then d_csf = -(slab.M_nluo + d2_1)
                 If Math.Abs(d_csf + d_3) > slab.M_nruo Then d_csf = -(slab.M_nruo + d_3)
             End If
-            If (System.Math.Min(A_s, A_ss)) < 0 Then
-                d_csf = -(System.Math.Min(A_s, A_ss))
+            If Math.Min(A_s, A_ss) < 0 Then
+                d_csf = -Math.Min(A_s, A_ss)
             End If
 
             For i = 0 To no_parts

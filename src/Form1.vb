@@ -1391,9 +1391,7 @@ composite_page:
 
         Dim o_dialog As OpenFileDialog
         o_dialog = New OpenFileDialog
-        Dim file As String
         Dim cancel_flag As Integer
-        file = o_dialog.FileName
         o_dialog.DefaultExt = ".tuk"
         o_dialog.Filter = "TRUEDEK files (*.tuk)|*.tuk|All Files (*.*)|*.*"
         cancel_flag = o_dialog.ShowDialog
@@ -1406,14 +1404,11 @@ composite_page:
         ' that folder.
         savedir = CurDir()
 
-        Dim reader As IO.StreamReader
         Dim filename As String
-        Dim file_len As Integer
 
         filename = o_dialog.FileName
         ' From here any error jumps to err_msg.
         On Error GoTo err_msg
-        file_len = Len(filename) - Len(CurDir()) - 1
 
         FileOpen(2, filename, OpenMode.Input)
         read_Data()
@@ -1424,9 +1419,8 @@ composite_page:
         Me.Refresh()
 
         Exit Sub
-        Dim Answer As Integer
 err_msg:
-        Answer = MsgBox("Error in Reading Data File", MsgBoxStyle.OkOnly)
+        MsgBox("Error in Reading Data File", MsgBoxStyle.OkOnly)
         FileClose(2)
 
     End Sub

@@ -414,12 +414,10 @@ Module Graphics_sub
         Textp = "j"
         g.DrawString(Textp, New Font("Symbol", 10, FontStyle.Italic), New System.Drawing.SolidBrush(Color.Black), New Point(xb + 100, yb))
         size = g.MeasureString(Textp, New Font("Symbol", 10, FontStyle.Italic))
-        xb = xb
         writecapacity("", "cc", "", slab.e_cc, xb + 100 + size.Width, yb, g, "", 2)
         Textp = "a"
         g.DrawString(Textp, New Font("Symbol", 10, FontStyle.Italic), New System.Drawing.SolidBrush(Color.Black), New Point(xb + 100 + 75, yb))
         size = g.MeasureString(Textp, New Font("Symbol", 10, FontStyle.Italic))
-        xb = xb
         writecapacity("", "cc", "", alp_cc, xb + 100 + 75 + size.Width, yb, g, "", 2)
         xb = xb - size.Width * 0.8
         yb += 15

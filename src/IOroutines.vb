@@ -5,7 +5,7 @@ Module IOroutines
 ' Fields are read in exactly the order Save_Data writes them. Input takes the next comma-separated
 ' field whatever line it is on, so adding or reordering a field in one routine but not the other
 ' shifts every later value into the wrong control.
-D0:     On Error GoTo line1
+        On Error GoTo line1
 
 
         ' The first line is the unquoted header that Save_Data writes with PrintLine. It is kept
@@ -123,8 +123,6 @@ L0:
 
     End Sub
     Sub save_as()
-        Dim choice, ans As Integer
-        Dim stype As String
         Dim savedialog As New SaveFileDialog
         savedialog.InitialDirectory = savedir
         savedialog.DefaultExt = ".tuk"
@@ -136,7 +134,6 @@ L0:
         If result = DialogResult.Cancel Then Exit Sub
 
         On Error GoTo L0
-        stype = savedialog.FileName
         If savedialog.FileName <> "" Then
             ' openfilename is set before the write, so later saves go to this path even if this
             ' write fails.
@@ -149,7 +146,7 @@ L0:
 
         Exit Sub
 L0:
-        ans = MsgBox("Error in Writing Data File")
+        MsgBox("Error in Writing Data File")
         FileClose(1)
 
 

@@ -85,7 +85,7 @@ Module formworkcalcs
         X += (msize.Width * 0.8)
         ' Uses 0.9 times the smaller of Z_n and Z_p, converted from Nmm to kNm. For example, a
         ' smaller Z of 20e6 prints 18.0 kNm.
-        writecapacity("M", "up", "", 0.9 * System.Math.Min(prob.Z_n, prob.Z_p) / 10 ^ 6, X, Y, g, "kNm", 1)
+        writecapacity("M", "up", "", 0.9 * Math.Min(prob.Z_n, prob.Z_p) / 10 ^ 6, X, Y, g, "kNm", 1)
         X = xb + 15
         Y += 15
         sym = "f"
