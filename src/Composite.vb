@@ -1,7 +1,7 @@
 Module Composite
     Sub Strength()
-        Dim f_double As Single = 0.8
-        Dim f2_double As Single = 0.9
+        Dim fc_factor As Single = 0.8
+        Dim phi As Single = 0.9
         'Moment capacity
         layreo = 2
         reodef(2, "ult")
@@ -10,7 +10,7 @@ Module Composite
         f_t = slab.f_c
         ' The reduced f_c applies to the sagging capacity only; f_t keeps the full slab.f_c for
         ' shear and the hogging sections.
-        f_c = f_double * slab.f_c
+        f_c = fc_factor * slab.f_c
         tens_need = 0.85 * f_c * 1000 * (slab.d_c - prob.d)
         Dim F, Ac, C_ex, depth, a, kud, k_u, Mn, M, phiM, x_i_n, d_req As Single
         Dim E_lc, E_ls, E_rc, E_rs As Single
@@ -58,8 +58,8 @@ Module Composite
                 ' x_i_n / phiM gives the force-weighted depth of the tension steel, and phiM is
                 ' the total tension F, both with the 0.9 factor. d_req collects the total steel
                 ' area, which is used later for shear.
-                x_i_n = x_i_n + reinf(j).A * reinf(j).y_r * f2_double * M
-                phiM = phiM + reinf(j).A * f2_double * M
+                x_i_n = x_i_n + reinf(j).A * reinf(j).y_r * phi * M
+                phiM = phiM + reinf(j).A * phi * M
                 d_req = d_req + reinf(j).A
             Next
             ' Zero tension gives Ac = 0 instead of dividing by zero.
@@ -403,7 +403,7 @@ Module Composite
         Dim a_t, a_c, D, y_ti As Single
         Dim M_cr, I_g, Mcr, E_h, I_ef, kcr, E_c_d As Single
         Dim e_cc, e_sh, phi_sh As Single
-        Dim depth, A_g, A_s, d_si, d_ssi, y_ba, kut, Ic, y_c_ki As Single
+        Dim steel_ratio, A_g, A_s, d_si, d_ssi, y_ba, kut, Ic, y_c_ki As Single
         Dim aa, ab, ca, cb, ka As Single
         E_c_d = E_c(slab.f_c)
         n_sc = E_s / E_c_d
@@ -507,13 +507,12 @@ Module Composite
 
         'slab short term
         M_cr = I_g / y_ti
-        ' depth here is the steel ratio reinf(0).A / (1000·slab.d_c).
-        depth = A_s / 1000 / slab.d_c
+        steel_ratio = A_s / 1000 / slab.d_c
         kcr = 0
         ' The shrinkage tension E_h reduces the 0.6√f_c cracking stress, and e_sh is treated as
         ' microstrain. A ratio of 0.01 with e_sh 600 gives 0.025/1.5 × 200000 × 600e-6 = 2.0,
         ' against 0.6√32 = 3.39.
-        E_h = (2.5 * depth - 0.8 * kcr) / (1 + 50 * depth) * E_s * e_sh / 1000000
+        E_h = (2.5 * steel_ratio - 0.8 * kcr) / (1 + 50 * steel_ratio) * E_s * e_sh / 1000000
         Mcr = M_cr * (0.6 * Math.Sqrt(slab.f_c) - E_h) / 1000000
 
         If ms = 0 Then ms = 1
@@ -527,7 +526,7 @@ Module Composite
     Sub Stiffness_neg(ByVal k_u, ByVal ms, ByRef E_ncfcc, ByRef E_ncfcs, ByRef M_cr, ByRef I_ef, ByVal lay)
         Dim d_t, reo_area, D, y_ti As Single
         Dim E_cs, E_c_d, n_c, e_cc, phi_sh, e_sh As Single
-        Dim p_s, kcr, Z_t, I_g, I_cr, kud As Single
+        Dim p_s, kcr, Z_t, I_g, I_cr, steel_ratio As Single
         Dim y_ba, Ab_s, reo_area1, d_si1, d_ssi1 As Single
         Dim d_ts, ra, rb, rc, d_a, d_b, ca2, cc2 As Single
         Dim sh_a, sh_b, defl As Single
@@ -635,10 +634,10 @@ Module Composite
 
         'slab short term
         Z_t = I_g / y_ti
-        kud = reo_area1 / 1000 / slab.d_c
+        steel_ratio = reo_area1 / 1000 / slab.d_c
         ' Unlike Stiffness, where kcr is 0, kcr here depends on slab depth.
         kcr = 0.4 / slab.d_c
-        p_s = (2.5 * kud - 0.8 * kcr) / (1 + 50 * kud) * E_cs * e_sh / 1000000
+        p_s = (2.5 * steel_ratio - 0.8 * kcr) / (1 + 50 * steel_ratio) * E_cs * e_sh / 1000000
         M_cr = Z_t * (0.6 * Math.Sqrt(slab.f_c) - p_s) / 1000000
 
         d_ts = (slab.d_c - reinf(2).y_r) * k_u

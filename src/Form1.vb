@@ -413,7 +413,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As System.Object, e As System.EventArgs) Handles Txt_space.TextChanged
+    Private Sub Txt_space_TextChanged(sender As System.Object, e As System.EventArgs) Handles Txt_space.TextChanged
         Trueini()
     End Sub
 
@@ -739,7 +739,7 @@ composite_page:
         End If
     End Sub
 
-    Private Sub Pictureresults_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Picture_Results.Paint
+    Private Sub Picture_Results_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Picture_Results.Paint
 
         Dim Width As Single = Picture_Results.Width
         Dim Height As Single = Picture_Results.Height
@@ -1129,11 +1129,11 @@ composite_page:
 
     End Sub
 
-    Private Sub txt_N_reospc_LostFocus(sender As Object, e As System.EventArgs) Handles txt_N_l_reospc.LostFocus
+    Private Sub txt_N_l_reospc_LostFocus(sender As Object, e As System.EventArgs) Handles txt_N_l_reospc.LostFocus
         Call reo_update()
     End Sub
 
-    Private Sub txt_N_reospc_TextChanged(sender As System.Object, e As System.EventArgs) Handles txt_N_l_reospc.TextChanged
+    Private Sub txt_N_l_reospc_TextChanged(sender As System.Object, e As System.EventArgs) Handles txt_N_l_reospc.TextChanged
 
     End Sub
 
@@ -1170,7 +1170,7 @@ composite_page:
         Call reo_update()
     End Sub
 
-    Private Sub GroupBox7_Enter(sender As System.Object, e As System.EventArgs) Handles Grp_rght.Enter
+    Private Sub Grp_rght_Enter(sender As System.Object, e As System.EventArgs) Handles Grp_rght.Enter
 
     End Sub
 
